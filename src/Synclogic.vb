@@ -3,6 +3,8 @@ Option Explicit On
 Imports System.Security.Principal
 
 Module Synclogic
+    ' The day picked in FrmDate, as short-date text; used when FrmSyncLogic.DateStarted is set.
+    Public DateSelected As String
     ''' <summary>
     ''' Devuelve Verdadero si el usuario con el que inicio sesión como administrador o si fue como usuario estándar
     ''' sin habilitar el control de cuentas de usuario
