@@ -109,7 +109,7 @@ Module Synclogic
         Dim _Index As Int16 = Nothing
         For Each _Row As DataGridViewRow In DgView.Rows
             For Each _Cell As DataGridViewCell In _Row.Cells
-                If Not _Cell.ColumnIndex = 0 Then
+                If _Cell.ColumnIndex = 0 Then
                     _DirSourceInfo = New System.IO.DirectoryInfo(_Cell.Value.ToString)
                 End If
             Next
