@@ -65,7 +65,7 @@ Module Synclogic
         Dim _Index As Integer
         Dim _DirSourceInfo As System.IO.DirectoryInfo = Nothing
         Dim _DirDestinationInfo As System.IO.DirectoryInfo = Nothing
-        Dim _Response As Boolean = 1
+        Dim _Response As Boolean = True
         For Each _Row As DataGridViewRow In DgView.Rows
             For Each _Cell As DataGridViewCell In _Row.Cells
                 If _Cell.ColumnIndex = 0 Then
@@ -83,7 +83,7 @@ Module Synclogic
                 ' Name keeps only the last path segment, so C:\Data\Photos is stored as Photos.
                 DirSource(_Index) = _DirSourceInfo.Name.ToString
                 DirDestination(_Index) = _DirDestinationInfo.Name.ToString
-                _Response = 0
+                _Response = False
                 _Index += 1
             End If
         Next
@@ -126,21 +126,21 @@ Module Synclogic
                 ' means every cell names an existing folder.
                 If Not FileIO.FileSystem.DirectoryExists(_Cell.Value.ToString) Then
                     MyPath = _Cell.Value.ToString
-                    Return 0
+                    Return False
                 End If
             Next
         Next
-        Return 1
+        Return True
     End Function
     Public Function FindRobocopyPath(ByRef RobocopyPath As String) As Boolean
         ' Only the system directory is searched, and RobocopyPath is cleared when the file is not
         ' there.
         If System.IO.File.Exists(Environment.SystemDirectory.ToString & "\Robocopy.exe") Then
             RobocopyPath = Environment.SystemDirectory.ToString & "\Robocopy.exe"
-            Return 1
+            Return True
         Else
             RobocopyPath = ""
-            Return 0
+            Return False
         End If
     End Function
 End Module
