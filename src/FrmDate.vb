@@ -4,7 +4,7 @@ Public Class FrmDate
         FrmSyncLogic.DateStarted = True
         ' MaxSelectionCount is 1, so SelectionStart is the picked day, stored as short-date text.
         DateSelected = MocFecha.SelectionStart.ToShortDateString
-        FrmSyncLogic.LblDate.Text = DateSelected.ToString()
+        FrmSyncLogic.LblDate.Text = DateSelected
         FrmSyncLogic.LblDate.Width = 67
         Me.Close()
     End Sub

@@ -81,8 +81,8 @@ Module Synclogic
                 ReDim Preserve DirSource(_Index)
                 ReDim Preserve DirDestination(_Index)
                 ' Name keeps only the last path segment, so C:\Data\Photos is stored as Photos.
-                DirSource(_Index) = _DirSourceInfo.Name.ToString
-                DirDestination(_Index) = _DirDestinationInfo.Name.ToString
+                DirSource(_Index) = _DirSourceInfo.Name
+                DirDestination(_Index) = _DirDestinationInfo.Name
                 _Response = False
                 _Index += 1
             End If
@@ -114,7 +114,7 @@ Module Synclogic
                 End If
             Next
             ReDim Preserve _DirectoriesSource(_Index)
-            _DirectoriesSource(_Index) = _DirSourceInfo.Name.ToString
+            _DirectoriesSource(_Index) = _DirSourceInfo.Name
             _Index += 1
         Next
         Return ConcatDirectories(_DirectoriesSource)
@@ -135,8 +135,8 @@ Module Synclogic
     Public Function FindRobocopyPath(ByRef RobocopyPath As String) As Boolean
         ' Only the system directory is searched, and RobocopyPath is cleared when the file is not
         ' there.
-        If System.IO.File.Exists(Environment.SystemDirectory.ToString & "\Robocopy.exe") Then
-            RobocopyPath = Environment.SystemDirectory.ToString & "\Robocopy.exe"
+        If System.IO.File.Exists(Environment.SystemDirectory & "\Robocopy.exe") Then
+            RobocopyPath = Environment.SystemDirectory & "\Robocopy.exe"
             Return True
         Else
             RobocopyPath = ""
