@@ -95,7 +95,7 @@ Module Synclogic
         Dim _Ult As Int16 = Directorios.Count - 1
         For _x = 0 To _Ult
             ' The last element gets no trailing comma. An empty array returns Nothing.
-            If _x = Directorios.Count - 1 Then
+            If _x = _Ult Then
                 _Elementos += Directorios(_x)
             Else
                 _Elementos &= Directorios(_x) & ","
