@@ -47,7 +47,7 @@ Partial Class FrmDate
         'BtnCancel
         '
         Me.BtnCancel.Location = New System.Drawing.Point(214, 207)
-        Me.BtnCancel.Name = "BtnCancelar"
+        Me.BtnCancel.Name = "BtnCancel"
         Me.BtnCancel.Size = New System.Drawing.Size(112, 28)
         Me.BtnCancel.TabIndex = 2
         Me.BtnCancel.Text = "Cancel"
@@ -62,7 +62,7 @@ Partial Class FrmDate
         Me.Controls.Add(Me.BtnCancel)
         Me.Controls.Add(Me.BtnAceptar)
         Me.Controls.Add(Me.MocFecha)
-        Me.Name = "Fecha"
+        Me.Name = "FrmDate"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Select Date"
         Me.ResumeLayout(False)
